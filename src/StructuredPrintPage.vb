@@ -39,8 +39,7 @@ Public Class StructuredPrintPages
         ' ArrayList.Add returns the zero-based index, so PageNumber is one-based: the first
         ' page gets index 0 and PageNumber 1.
         Page.PageNumber = Add(Page) + 1
-        ' Returns the zero-based index. A third page returns 2 and carries PageNumber 3.
-        Return Page.PageNumber - 1
+        Return Page.PageNumber
     End Function
 
     ''' <summary>
