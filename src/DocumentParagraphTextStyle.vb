@@ -35,9 +35,23 @@ Public Class DocumentParagraphTextStyle
 
 
     ''' <summary>
-    ''' Border colour used by this style
+    ''' Border colour used by this style. A Pen cannot be serialized, so its colour and width
+    ''' are serialized in its place and the pen is rebuilt from them.
     ''' </summary>
-    Private _Border As Pen = Pens.Transparent
+    <NonSerialized()> Private _Border As Pen = Pens.Transparent
+    Private _BorderColour As Color
+    Private _BorderWidth As Single
+
+    <System.Runtime.Serialization.OnSerializing()> _
+    Private Sub SaveBorder(ByVal Context As System.Runtime.Serialization.StreamingContext)
+        _BorderColour = _Border.Color
+        _BorderWidth = _Border.Width
+    End Sub
+
+    <System.Runtime.Serialization.OnDeserialized()> _
+    Private Sub RestoreBorder(ByVal Context As System.Runtime.Serialization.StreamingContext)
+        _Border = New Pen(_BorderColour, _BorderWidth)
+    End Sub
 
     ''' <summary>
     ''' Fill highlight used by this style
@@ -222,7 +236,9 @@ Public Class DocumentParagraphTextStyle
             ' The fill is drawn first so that the borders and text end up on top of it. The
             ' test compares against the named Transparent colour. An ARGB colour with zero
             ' alpha is not equal to it, so it still takes this fill call.
-            g.FillRectangle(ColourBrush(_Highlight), rcBounds)
+            Using HighlightBrush As SolidBrush = ColourBrush(_Highlight)
+                g.FillRectangle(HighlightBrush, rcBounds)
+            End Using
         End If
 
         ' Cells may have borders on any or all sides
@@ -253,8 +269,9 @@ Public Class DocumentParagraphTextStyle
             sf.Alignment = StringAlignment.Center
         End If
 
-        ' Vertical Alignment
-        Dim iTextHeight As Integer = Font.Height
+        ' Vertical Alignment. The text line is placed with a gutter above and below it, which the
+        ' Inflate below takes off again, so the whole line fits inside the gutters.
+        Dim iTextHeight As Integer = Font.Height + 2 * _TextGutter
 
         Dim iTopPosition As Single
 
@@ -267,29 +284,32 @@ Public Class DocumentParagraphTextStyle
             Case CellTextVerticalAlignment.MiddleAlign
 
                 ' The division is floating point, so odd heights give half pixels. Example:
-                ' Top 100, Height 40, font height 16 gives 100 + 20 - 8 = 112.
+                ' Top 100, Height 40, font height 16 and gutter 2 give 100 + 20 - 10 = 110.
                 iTopPosition = CSng(rcBounds.Top + rcBounds.Height / 2 - iTextHeight / 2)
 
             Case CellTextVerticalAlignment.BottomAlign
 
-                ' The bottom of the text line lines up with the bottom edge of the cell.
+                ' The text line and the gutter below it end at the bottom edge of the cell.
                 iTopPosition = rcBounds.Bottom - iTextHeight
 
         End Select
 
-        ' Spans the full cell width but is only one font line tall, placed by the vertical
-        ' alignment above.
+        ' Spans the full cell width and is one font line plus its gutters tall, placed by the
+        ' vertical alignment above.
         Dim rcString As New RectangleF(rcBounds.Left, iTopPosition, rcBounds.Width, iTextHeight)
 
         ' Allow gutters on text according to style
         With rcString
             ' Each edge moves inward by the gutter. A 200 wide cell with gutter 2 leaves 196
-            ' for the text, and the height loses 4 the same way.
+            ' for the text, and the height loses the 4 that was added for the gutters.
             .Inflate(-_TextGutter, -_TextGutter)
         End With
 
         ' Draw the string
-        g.DrawString(s, Font, New SolidBrush(Forecolour), rcString, sf)
+        Using TextBrush As New SolidBrush(Forecolour)
+            g.DrawString(s, Font, TextBrush, rcString, sf)
+        End Using
+        sf.Dispose()
 
     End Sub
 

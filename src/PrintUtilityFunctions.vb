@@ -38,6 +38,13 @@ Module PrintUtilityFunctions
             ' Any value other than left or right alignment is centred.
             CellStringFormat.Alignment = StringAlignment.Center
         End If
+        If VerticalAlignment = DocumentParagraphTextStyle.CellTextVerticalAlignment.TopAlign Then
+            CellStringFormat.LineAlignment = StringAlignment.Near
+        ElseIf VerticalAlignment = DocumentParagraphTextStyle.CellTextVerticalAlignment.BottomAlign Then
+            CellStringFormat.LineAlignment = StringAlignment.Far
+        Else
+            CellStringFormat.LineAlignment = StringAlignment.Center
+        End If
         ' The gutter is removed from every side. A 100x40 cell with gutter 5 gives a 90x30
         ' text area offset by 5,5.
         Dim TextBounds As New RectangleF(BoundingRect.X + CellGutter, _
@@ -50,6 +57,7 @@ Module PrintUtilityFunctions
                           Brushes.Black, _
                           TextBounds, _
                           CellStringFormat)
+        CellStringFormat.Dispose()
 
     End Function
 

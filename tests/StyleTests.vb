@@ -83,4 +83,59 @@ Public Class StyleTests
         Assert.Throws(Of ArgumentException)(Sub() style.TextGutter = -1)
     End Sub
 
+    <Fact>
+    Public Sub DrawStringKeepsTheWholeTextLineInsideTheGutters()
+        ' Gutter 2 in a cell must draw what gutter 0 draws in that cell shrunk by 2 on each side,
+        ' descenders included, whatever the vertical alignment.
+        Dim style As New DocumentParagraphTextStyle("Cell", New Font(FontFamily.GenericSansSerif, 12))
+        For Each alignment As DocumentParagraphTextStyle.CellTextVerticalAlignment In [Enum].GetValues(GetType(DocumentParagraphTextStyle.CellTextVerticalAlignment))
+            style.VerticalAlignment = alignment
+            Dim drawn As New List(Of Bitmap)
+            For Each gutter As Integer In {2, 0}
+                style.TextGutter = gutter
+                Dim bmp As New Bitmap(200, 60)
+                Using g As Graphics = Graphics.FromImage(bmp)
+                    g.Clear(Color.White)
+                    style.DrawString("gjpqy", g, New Rectangle(10 - gutter, 10 - gutter, 180 + 2 * gutter, 40 + 2 * gutter))
+                End Using
+                drawn.Add(bmp)
+            Next
+            For x As Integer = 0 To 199
+                For y As Integer = 0 To 59
+                    Assert.True(drawn(0).GetPixel(x, y) = drawn(1).GetPixel(x, y), alignment.ToString & " differs at " & x & "," & y)
+                Next
+            Next
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub DrawCellStringPlacesTextByTheVerticalAlignment()
+        Dim tops As New List(Of Integer)
+        For Each alignment As DocumentParagraphTextStyle.CellTextVerticalAlignment In [Enum].GetValues(GetType(DocumentParagraphTextStyle.CellTextVerticalAlignment))
+            Using bmp As New Bitmap(100, 90), g As Graphics = Graphics.FromImage(bmp)
+                g.Clear(Color.White)
+                PrintUtilityFunctions.DrawCellString("MMM", DocumentParagraphTextStyle.CellTextHorizontalAlignment.LeftAlign, alignment, New Rectangle(0, 0, 100, 90), False, g, New Font(FontFamily.GenericSansSerif, 12), Brushes.White, Pens.Black, 0)
+                tops.Add(Enumerable.Range(0, 90).First(Function(y) Enumerable.Range(0, 100).Any(Function(x) bmp.GetPixel(x, y).R < 128)))
+            End Using
+        Next
+        Assert.True(tops(0) < 20 AndAlso tops(1) > 30 AndAlso tops(1) < 50 AndAlso tops(2) > 60, String.Join(",", tops))
+    End Sub
+
+    <Fact>
+    Public Sub StyleSetSurvivesBinarySerializationWithItsBorders()
+        Dim styles As DocumentParagraphTextStyles = DocumentParagraphTextStyles.GenerateDefaultStyleSet()
+        styles("Body").Border = New Pen(Color.Red, 3)
+        Dim copy As DocumentParagraphTextStyles
+        Using stream As New IO.MemoryStream
+            Dim formatter As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
+            formatter.Serialize(stream, styles)
+            stream.Position = 0
+            copy = CType(formatter.Deserialize(stream), DocumentParagraphTextStyles)
+        End Using
+        Assert.Equal(Color.Red, copy("Body").Border.Color)
+        Assert.Equal(3.0F, copy("Body").Border.Width)
+        Assert.Equal(Color.Black, copy("Heading").Border.Color)
+        Assert.Equal(14.0F, copy("Heading").Font.SizeInPoints)
+    End Sub
+
 End Class
