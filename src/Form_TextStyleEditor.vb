@@ -96,13 +96,15 @@ Public Class Form_TextStyleEditor
     ''' -----------------------------------------------------------------------------
     Private Sub DrawColour(ByVal g As System.Drawing.Graphics, ByVal c As System.Drawing.Color, ByVal rc As System.Drawing.Rectangle)
         ' Clear the area
-        g.Clear(System.Drawing.Color.White)
+        g.FillRectangle(Brushes.White, rc)
 
         ' Draw the sample colour oval
-        Dim ColourRectangle As New Rectangle(0, 0, 15, 15)
-        ' The swatch is a 15 x 15 circle at the origin of g. The name text starts 10 px in from
+        Dim ColourRectangle As New Rectangle(rc.Left, rc.Top, 15, 15)
+        ' The swatch is a 15 x 15 circle at the top left of rc. The name text starts 10 px in from
         ' rc.Left.
-        g.FillEllipse(New System.Drawing.SolidBrush(c), ColourRectangle)
+        Using ColourBrush As New System.Drawing.SolidBrush(c)
+            g.FillEllipse(ColourBrush, ColourRectangle)
+        End Using
 
         ' Draw the text in an exposed bit to access it
         g.DrawString(c.Name, Me.Font, Brushes.Black, New RectangleF(rc.Left + 10, rc.Top, rc.Width, rc.Height))
@@ -159,6 +161,9 @@ Public Class Form_TextStyleEditor
             Dim NewPen As New System.Drawing.Pen(CType(Me.ComboBox_BorderColour.SelectedItem, System.Drawing.Color), CType(Me.ComboBox_LineWidth.SelectedItem, Single))
             If ListBox_TextStyleNames.SelectedIndex <> -1 Then
                 With CType(Me.ListBox_TextStyleNames.SelectedItem, DocumentParagraphTextStyle)
+                    ' A combo with no selection keeps the style's own colour or width.
+                    If Me.ComboBox_BorderColour.SelectedIndex = -1 Then NewPen.Color = .Border.Color
+                    If Me.ComboBox_LineWidth.SelectedIndex = -1 Then NewPen.Width = .Border.Width
                     .Border = NewPen
                     PictureBox_Sample.Refresh()
                 End With
@@ -176,6 +181,7 @@ Public Class Form_TextStyleEditor
             ' Must be set before any control is touched. Otherwise the first control set here (the
             ' font name) would overwrite the style with values from the previous style's controls.
             Me._InEdit = True
+            Try
             With CType(Me.ListBox_TextStyleNames.SelectedItem, DocumentParagraphTextStyle)
                 ' TextBox_StyleName is read-only here, so its TextChanged handler does nothing.
                 Me.TextBox_StyleName.Text = .Name
@@ -233,8 +239,11 @@ Public Class Form_TextStyleEditor
                 End Select
                 Me.PictureBox_Sample.Refresh()
             End With
-            ' From here on, user changes to the controls write back to the style again.
+            Finally
+            ' From here on, user changes to the controls write back to the style again, even
+            ' when loading the style threw.
             Me._InEdit = False
+            End Try
         Else
             Me.Button_RemoveTextStyle.Enabled = False
         End If
@@ -257,10 +266,10 @@ Public Class Form_TextStyleEditor
         Me.GroupBox_Font.Enabled = False
         Me.GroupBox_Alignment.Enabled = False
 
-        Me.TextBox_StyleName.Text = ""
         ' Making the box editable lets TextBox_StyleName_TextChanged enable or disable the accept
-        ' button as the user types.
+        ' button as the user types, starting with the clearing of the box.
         Me.TextBox_StyleName.ReadOnly = False
+        Me.TextBox_StyleName.Text = ""
         Me.Button_AcceptName.Visible = True
     End Sub
 
@@ -452,29 +461,31 @@ Public Class Form_TextStyleEditor
         cb.Items.Add(Color.YellowGreen)
     End Function
     Private Sub ComboBox_TextColour_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles ComboBox_TextColour.DrawItem
-        ' sender and selecteditem are late bound, which needs Option Strict Off. The colour drawn
-        ' is the combo's SelectedItem, not the item at e.Index.
-        Me.DrawColour(e.Graphics, sender.selecteditem, e.Bounds)
+        ' sender and Items are late bound, which needs Option Strict Off. The colour drawn is the
+        ' item at e.Index, which is -1 when there is no item to draw.
+        If e.Index <> -1 Then Me.DrawColour(e.Graphics, sender.Items(e.Index), e.Bounds)
         e.DrawFocusRectangle()
     End Sub
     Private Sub ComboBox_HighlightColour_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles ComboBox_HighlightColour.DrawItem
-        Me.DrawColour(e.Graphics, sender.selecteditem, e.Bounds)
+        If e.Index <> -1 Then Me.DrawColour(e.Graphics, sender.Items(e.Index), e.Bounds)
         e.DrawFocusRectangle()
     End Sub
     Private Sub ComboBox_BorderColour_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles ComboBox_BorderColour.DrawItem
-        Me.DrawColour(e.Graphics, sender.selecteditem, e.Bounds)
+        If e.Index <> -1 Then Me.DrawColour(e.Graphics, sender.Items(e.Index), e.Bounds)
         e.DrawFocusRectangle()
     End Sub
     Private Sub ComboBox_LineWidth_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles ComboBox_LineWidth.DrawItem
         ' Clear the area
-        e.Graphics.Clear(System.Drawing.Color.White)
+        e.Graphics.FillRectangle(Brushes.White, e.Bounds)
+        If e.Index = -1 Then Return
 
-        ' The pen width is the selected stock width in pixels, so the row shows how thick the line
+        ' The pen width is the row's stock width in pixels, so the row shows how thick the line
         ' will be.
-        Dim LineWidth As New System.Drawing.Pen(Drawing.Color.Black, sender.selecteditem)
+        Dim LineWidth As New System.Drawing.Pen(Drawing.Color.Black, sender.Items(e.Index))
         ' The line is drawn at half the item height using integer division, so a 15 px item puts
-        ' it at y = 7.
-        e.Graphics.DrawLine(LineWidth, 0, e.Bounds.Height \ 2, e.Bounds.Width, e.Bounds.Height \ 2)
+        ' it 7 px below the item's top.
+        e.Graphics.DrawLine(LineWidth, e.Bounds.Left, e.Bounds.Top + e.Bounds.Height \ 2, e.Bounds.Right, e.Bounds.Top + e.Bounds.Height \ 2)
+        LineWidth.Dispose()
         e.DrawFocusRectangle()
     End Sub
 #End Region

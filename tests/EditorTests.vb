@@ -133,6 +133,53 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub EditorKeepsWhatItsControlsCannotShowAndRecoversFromAStyleItCannotLoad()
+        Dim styles As DocumentParagraphTextStyles = DocumentParagraphTextStyles.GenerateDefaultStyleSet()
+        Dim heading As DocumentParagraphTextStyle = styles("Heading")
+        Dim body As DocumentParagraphTextStyle = styles("Body")
+        Dim unnamed As Color = Color.FromArgb(10, 20, 30)
+        heading.Border = New Pen(unnamed, 1.0F)
+        body.Border = New Pen(Color.Red, 2.5F)
+        Using form As New Form_TextStyleEditor
+            form.TextStyles = styles
+            WithEditor(
+                Sub() form.ShowDialog(),
+                Sub(editor)
+                    Dim list As ListBox = Find(Of ListBox)(editor, "ListBox_TextStyleNames")
+                    list.SelectedItem = heading
+                    Find(Of ComboBox)(editor, "ComboBox_LineWidth").SelectedItem = 2.0F
+                    Assert.Equal(unnamed, heading.Border.Color)
+                    list.SelectedItem = body
+                    Find(Of ComboBox)(editor, "ComboBox_BorderColour").SelectedItem = Color.Blue
+                    Assert.Equal(2.5F, body.Border.Width)
+
+                    heading.Font = New Font(FontFamily.GenericSansSerif, 6)
+                    Assert.Throws(Of ArgumentOutOfRangeException)(Sub() list.SelectedItem = heading)
+                    Find(Of CheckBox)(editor, "CheckBox_TopBorder").Checked = True
+                    Assert.True(heading.TopBorder)
+                    Click(editor, "Button_OK")
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DropDownRowsDrawTheirOwnItemInsideTheirBounds()
+        Dim onDrawItem As Reflection.MethodInfo = GetType(ComboBox).GetMethod("OnDrawItem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Using form As New Form_TextStyleEditor, bmp As New Bitmap(120, 60), g As Graphics = Graphics.FromImage(bmp)
+            Dim colours As ComboBox = Find(Of ComboBox)(form, "ComboBox_TextColour")
+            Dim widths As ComboBox = Find(Of ComboBox)(form, "ComboBox_LineWidth")
+            colours.SelectedItem = Color.Black
+            widths.SelectedItem = 0.5F
+            g.Clear(Color.Lime)
+            onDrawItem.Invoke(colours, {New DrawItemEventArgs(g, form.Font, New Rectangle(0, 20, 120, 15), colours.Items.IndexOf(Color.Red), DrawItemState.None)})
+            onDrawItem.Invoke(widths, {New DrawItemEventArgs(g, form.Font, New Rectangle(0, 40, 120, 15), widths.Items.IndexOf(5.0F), DrawItemState.None)})
+            Assert.Equal(Color.Lime.ToArgb(), bmp.GetPixel(60, 5).ToArgb())
+            Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(7, 27).ToArgb())
+            Assert.Equal(Color.Black.ToArgb(), bmp.GetPixel(100, 45).ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EditOpensTheDialogOnTheCollectionAndKeepsItsEdits()
         Dim styles As DocumentParagraphTextStyles = DocumentParagraphTextStyles.GenerateDefaultStyleSet()
         WithEditor(
