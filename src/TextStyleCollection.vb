@@ -78,6 +78,7 @@ Imports System.Windows.Forms.Design
          If tse.ShowDialog = DialogResult.OK Then
 
          End If
+         tse.Dispose()
      End Sub
 
      Public Sub AddStyle(ByVal Style As DocumentParagraphTextStyle)
@@ -109,7 +110,7 @@ Imports System.Windows.Forms.Design
 
              If TypeOf component Is StructuredDocuments.TextStyleProvider Then
 
-                 Dim tsf As New Form_TextStyleEditor
+                 Using tsf As New Form_TextStyleEditor
 
                  If TypeOf component Is StructuredDocuments.TextStyleProvider Then
                      tsf.TextStyles = CType(component, StructuredDocuments.TextStyleProvider).DocumentTextStyles
@@ -124,6 +125,7 @@ Imports System.Windows.Forms.Design
                          Return False
                      End If
                  End If
+                 End Using
              End If
          End If
          Return False
