@@ -7,7 +7,7 @@ Imports System.Drawing.Printing
 Public Class StructuredPrintPage
 
     Dim _Landscape As Boolean = False
-    Private _BottomMarging As Integer
+    Private _BottomMargin As Integer
     Private _TopMargin As Integer
     Private _LeftMargin As Integer
     Private _RightMargin As Integer
