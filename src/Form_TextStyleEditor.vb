@@ -32,10 +32,10 @@ Public Class Form_TextStyleEditor
 
         ' Populate the Font name dropdown list
         Dim FontCollection As New System.Drawing.Text.InstalledFontCollection
-        Dim Font As System.Drawing.FontFamily
-        For Each Font In FontCollection.Families
-            Me.ComboBox_FontNames.Items.Add(Font.Name)
-        Next Font
+        Dim Family As System.Drawing.FontFamily
+        For Each Family In FontCollection.Families
+            Me.ComboBox_FontNames.Items.Add(Family.Name)
+        Next Family
     End Sub
 
 #End Region
@@ -65,12 +65,12 @@ Public Class Form_TextStyleEditor
         If Not Me._TextStyles Is Nothing Then
             ' ListBox the document paragraph style names
             ListBox_TextStyleNames.Items.Clear()
-            Dim Name As DocumentParagraphTextStyle
+            Dim Style As DocumentParagraphTextStyle
             ' The list items are the style objects taken from Styles. The handlers below edit them
             ' through SelectedItem.
-            For Each Name In _TextStyles.Styles
-                Me.ListBox_TextStyleNames.Items.Add(Name)
-            Next Name
+            For Each Style In _TextStyles.Styles
+                Me.ListBox_TextStyleNames.Items.Add(Style)
+            Next Style
 
             If ListBox_TextStyleNames.Items.Count > 0 Then
                 ' Selecting index 0 raises SelectedValueChanged, which loads that style into the
@@ -481,11 +481,11 @@ Public Class Form_TextStyleEditor
 
         ' The pen width is the row's stock width in pixels, so the row shows how thick the line
         ' will be.
-        Dim LineWidth As New System.Drawing.Pen(Drawing.Color.Black, sender.Items(e.Index))
+        Dim LinePen As New System.Drawing.Pen(Drawing.Color.Black, sender.Items(e.Index))
         ' The line is drawn at half the item height using integer division, so a 15 px item puts
         ' it 7 px below the item's top.
-        e.Graphics.DrawLine(LineWidth, e.Bounds.Left, e.Bounds.Top + e.Bounds.Height \ 2, e.Bounds.Right, e.Bounds.Top + e.Bounds.Height \ 2)
-        LineWidth.Dispose()
+        e.Graphics.DrawLine(LinePen, e.Bounds.Left, e.Bounds.Top + e.Bounds.Height \ 2, e.Bounds.Right, e.Bounds.Top + e.Bounds.Height \ 2)
+        LinePen.Dispose()
         e.DrawFocusRectangle()
     End Sub
 #End Region
